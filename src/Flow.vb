@@ -15,8 +15,8 @@ Public Class Flow
     End Sub
 
     ''' <summary>
-    ''' Both start at 0. Open sets 121 and Save As sets 212, each only after a confirmed dialog, and
-    ''' savemenu_Click checks for these exact values.
+    ''' Both start at 0. Open sets 121 and clears save, Save As sets 212, each only after a confirmed
+    ''' dialog, and savemenu_Click checks for these exact values.
     ''' </summary>
     Dim open As Integer, save As Integer
     Private MDI As MDI
@@ -85,7 +85,7 @@ Public Class Flow
         ' Each window is a separate Flow with its own markers and dialogs, so Save works per
         ' window.
         Dim newmenu As New Flow
-        newmenu.MdiParent = MDI
+        newmenu.MdiParent = MdiParent
         newmenu.Show()
     End Sub
 
@@ -95,9 +95,10 @@ Public Class Flow
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Me.Text = OpenFileDialog1.FileName & " - Flowpad Beta"
             ' LoadFile with only a path reads RTF and throws on a non-RTF file. The title is
-            ' already changed by then, but open stays unchanged.
+            ' already changed by then, but open and save stay unchanged.
             RichTextBox1.LoadFile(OpenFileDialog1.FileName)
             open = 121
+            save = 0
         End If
 
     End Sub
@@ -118,7 +119,35 @@ Public Class Flow
 
     Private Sub printpreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles printpreview.Click
         PrintPreviewDialog1.Document = Me.PrintDocument1
+        ' Under Mono the preview leaves its own controller on the document: put back the one that prints.
+        Dim controller As PrintController = PrintDocument1.PrintController
         PrintPreviewDialog1.ShowDialog()
+        PrintDocument1.PrintController = controller
+    End Sub
+
+    ''' <summary>
+    ''' The first character and the number of the page that PrintPage draws next; BeginPrint
+    ''' starts each print or preview from the top.
+    ''' </summary>
+    Dim printchar As Integer, printpage As Integer
+
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles PrintDocument1.BeginPrint
+        printchar = 0
+        printpage = 0
+    End Sub
+
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim chars, lines As Integer, draw As Boolean
+        Dim settings As PrinterSettings = PrintDocument1.PrinterSettings
+        ' Pages before the chosen range are measured but not drawn.
+        Do
+            printpage += 1
+            e.Graphics.MeasureString(RichTextBox1.Text.Substring(printchar), RichTextBox1.Font, e.MarginBounds.Size, StringFormat.GenericDefault, chars, lines)
+            draw = settings.PrintRange <> PrintRange.SomePages OrElse printpage >= settings.FromPage
+            If draw Then e.Graphics.DrawString(RichTextBox1.Text.Substring(printchar, chars), RichTextBox1.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericDefault)
+            printchar += chars
+        Loop Until draw OrElse printchar >= RichTextBox1.Text.Length
+        e.HasMorePages = printchar < RichTextBox1.Text.Length AndAlso (settings.PrintRange <> PrintRange.SomePages OrElse printpage < settings.ToPage)
     End Sub
 
     ''' <summary>
@@ -133,22 +162,22 @@ Public Class Flow
         SaveFileDialog1.Filter = "Case Box Flow | *.cbf"
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Me.Text = SaveFileDialog1.FileName & " - Flowpad Beta"
-            ' SaveFile with only a path writes RTF, so .cbf files hold RTF.
-            RichTextBox1.SaveFile(SaveFileDialog1.FileName)
+            ' SaveFile writes RTF, so .cbf files hold RTF.
+            RichTextBox1.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.RichText)
             save = 212
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Save As wins over Open: once a file is saved, later saves go to the Save As path even if
-    ''' another file was opened after it. With neither marker set, it falls back to Save As.
+    ''' The latest Open or Save As wins: Open clears save, so later saves go to the opened file until
+    ''' the next Save As. With neither marker set, it falls back to Save As.
     ''' </summary>
     Private Sub savemenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles savemenu.Click
         If save = 212 Then
-            RichTextBox1.SaveFile(SaveFileDialog1.FileName)
+            RichTextBox1.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.RichText)
         ElseIf open = 121 Then
-            RichTextBox1.SaveFile(OpenFileDialog1.FileName)
+            RichTextBox1.SaveFile(OpenFileDialog1.FileName, RichTextBoxStreamType.RichText)
         Else : saveasmenu.PerformClick()
         End If
         

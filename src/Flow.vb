@@ -139,15 +139,16 @@ Public Class Flow
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim chars, lines As Integer, draw As Boolean
         Dim settings As PrinterSettings = PrintDocument1.PrinterSettings
+        Dim text As String = RichTextBox1.Text
         ' Pages before the chosen range are measured but not drawn.
         Do
             printpage += 1
-            e.Graphics.MeasureString(RichTextBox1.Text.Substring(printchar), RichTextBox1.Font, e.MarginBounds.Size, StringFormat.GenericDefault, chars, lines)
+            e.Graphics.MeasureString(text.Substring(printchar), RichTextBox1.Font, e.MarginBounds.Size, StringFormat.GenericDefault, chars, lines)
             draw = settings.PrintRange <> PrintRange.SomePages OrElse printpage >= settings.FromPage
-            If draw Then e.Graphics.DrawString(RichTextBox1.Text.Substring(printchar, chars), RichTextBox1.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericDefault)
+            If draw Then e.Graphics.DrawString(text.Substring(printchar, chars), RichTextBox1.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericDefault)
             printchar += chars
-        Loop Until draw OrElse printchar >= RichTextBox1.Text.Length
-        e.HasMorePages = printchar < RichTextBox1.Text.Length AndAlso (settings.PrintRange <> PrintRange.SomePages OrElse printpage < settings.ToPage)
+        Loop Until draw OrElse printchar >= text.Length
+        e.HasMorePages = printchar < text.Length AndAlso (settings.PrintRange <> PrintRange.SomePages OrElse printpage < settings.ToPage)
     End Sub
 
     ''' <summary>

@@ -90,7 +90,7 @@ Public Class Flow
     End Sub
 
     Private Sub openmenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles openmenu.Click
-        OpenFileDialog1.DefaultExt = "*.cbf"
+        OpenFileDialog1.DefaultExt = "cbf"
         OpenFileDialog1.Filter = "Case Box Flows | *.cbf"
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Me.Text = OpenFileDialog1.FileName & " - Flowpad Beta"
@@ -159,7 +159,7 @@ Public Class Flow
     End Sub
 
     Private Sub saveasmenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles saveasmenu.Click
-        SaveFileDialog1.DefaultExt = "*.cbf"
+        SaveFileDialog1.DefaultExt = "cbf"
         SaveFileDialog1.Filter = "Case Box Flow | *.cbf"
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Me.Text = SaveFileDialog1.FileName & " - Flowpad Beta"

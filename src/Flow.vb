@@ -84,9 +84,9 @@ Public Class Flow
     Private Sub newmenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles newmenu.Click
         ' Each window is a separate Flow with its own markers and dialogs, so Save works per
         ' window.
-        Dim newmenu As New Flow
-        newmenu.MdiParent = MdiParent
-        newmenu.Show()
+        Dim flow As New Flow
+        flow.MdiParent = MdiParent
+        flow.Show()
     End Sub
 
     Private Sub openmenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles openmenu.Click

@@ -19,7 +19,6 @@ Public Class Flow
     ''' dialog, and savemenu_Click checks for these exact values.
     ''' </summary>
     Dim open As Integer, save As Integer
-    Private MDI As MDI
 
     Private Sub aboutmenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles aboutmenu.Click
         Dim about As New About

@@ -36,16 +36,16 @@ Partial Class Flow
     Friend WithEvents newmenu As System.Windows.Forms.MenuItem
     Friend WithEvents openmenu As System.Windows.Forms.MenuItem
     Friend WithEvents closemenu As System.Windows.Forms.MenuItem
-    Friend WithEvents seporator3 As System.Windows.Forms.MenuItem
+    Friend WithEvents separator3 As System.Windows.Forms.MenuItem
     Friend WithEvents savemenu As System.Windows.Forms.MenuItem
     Friend WithEvents saveasmenu As System.Windows.Forms.MenuItem
     Friend WithEvents cutmenu As System.Windows.Forms.MenuItem
     Friend WithEvents selectallmenu As System.Windows.Forms.MenuItem
-    Friend WithEvents seperator1 As System.Windows.Forms.MenuItem
+    Friend WithEvents separator1 As System.Windows.Forms.MenuItem
     Friend WithEvents printpreview As System.Windows.Forms.MenuItem
     Friend WithEvents fontmenu As System.Windows.Forms.MenuItem
     Friend WithEvents printmenu As System.Windows.Forms.MenuItem
-    Friend WithEvents seporator2 As System.Windows.Forms.MenuItem
+    Friend WithEvents separator2 As System.Windows.Forms.MenuItem
     Friend WithEvents quitmenu As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
     Friend WithEvents blackmenu As System.Windows.Forms.MenuItem
@@ -69,13 +69,13 @@ Partial Class Flow
         Me.newmenu = New System.Windows.Forms.MenuItem
         Me.openmenu = New System.Windows.Forms.MenuItem
         Me.closemenu = New System.Windows.Forms.MenuItem
-        Me.seporator3 = New System.Windows.Forms.MenuItem
+        Me.separator3 = New System.Windows.Forms.MenuItem
         Me.savemenu = New System.Windows.Forms.MenuItem
         Me.saveasmenu = New System.Windows.Forms.MenuItem
-        Me.seperator1 = New System.Windows.Forms.MenuItem
+        Me.separator1 = New System.Windows.Forms.MenuItem
         Me.printpreview = New System.Windows.Forms.MenuItem
         Me.printmenu = New System.Windows.Forms.MenuItem
-        Me.seporator2 = New System.Windows.Forms.MenuItem
+        Me.separator2 = New System.Windows.Forms.MenuItem
         Me.quitmenu = New System.Windows.Forms.MenuItem
         Me.MenuItem23 = New System.Windows.Forms.MenuItem
         Me.cutmenu = New System.Windows.Forms.MenuItem
@@ -117,7 +117,7 @@ Partial Class Flow
         'MenuItem1
         '
         Me.MenuItem1.Index = 0
-        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.newmenu, Me.openmenu, Me.closemenu, Me.seporator3, Me.savemenu, Me.saveasmenu, Me.seperator1, Me.printpreview, Me.printmenu, Me.seporator2, Me.quitmenu})
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.newmenu, Me.openmenu, Me.closemenu, Me.separator3, Me.savemenu, Me.saveasmenu, Me.separator1, Me.printpreview, Me.printmenu, Me.separator2, Me.quitmenu})
         Me.MenuItem1.Text = "&File"
         '
         'newmenu
@@ -138,10 +138,10 @@ Partial Class Flow
         Me.closemenu.Shortcut = System.Windows.Forms.Shortcut.CtrlW
         Me.closemenu.Text = "C&lose"
         '
-        'seporator3
+        'separator3
         '
-        Me.seporator3.Index = 3
-        Me.seporator3.Text = "-"
+        Me.separator3.Index = 3
+        Me.separator3.Text = "-"
         '
         'savemenu
         '
@@ -155,10 +155,10 @@ Partial Class Flow
         Me.saveasmenu.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftS
         Me.saveasmenu.Text = "Save &As"
         '
-        'seperator1
+        'separator1
         '
-        Me.seperator1.Index = 6
-        Me.seperator1.Text = "-"
+        Me.separator1.Index = 6
+        Me.separator1.Text = "-"
         '
         'printpreview
         '
@@ -172,10 +172,10 @@ Partial Class Flow
         Me.printmenu.Shortcut = System.Windows.Forms.Shortcut.CtrlP
         Me.printmenu.Text = "&Print"
         '
-        'seporator2
+        'separator2
         '
-        Me.seporator2.Index = 9
-        Me.seporator2.Text = "-"
+        Me.separator2.Index = 9
+        Me.separator2.Text = "-"
         '
         'quitmenu
         '
